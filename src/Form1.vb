@@ -34,7 +34,13 @@ Public Class Form1
             ' Each file is handled in its own Try, so one failing file is reported and the rest
             ' are still processed.
             Try
-                Texte = Caracteriser(My.Computer.FileSystem.ReadAllText(Fichier))
+                Try
+                    Texte = My.Computer.FileSystem.ReadAllText(Fichier, New System.Text.UTF8Encoding(False, True))
+                Catch ex As System.Text.DecoderFallbackException
+                    ' A file that is not UTF-8 is ANSI (Windows-1252).
+                    Texte = My.Computer.FileSystem.ReadAllText(Fichier, System.Text.Encoding.GetEncoding(1252))
+                End Try
+                Texte = Caracteriser(Texte)
                 ' False overwrites the file instead of appending.
                 My.Computer.FileSystem.WriteAllText(Fichier, Texte, False)
             Catch ex As Exception

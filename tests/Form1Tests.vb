@@ -102,10 +102,13 @@ Public Class Form1Tests
     Public Sub Modifier_RewritesEachFileWithPlainLowercaseLetters()
         Dim a As String = Antiseche("a.txt", "é è ê ë à â ä î ï ô ö ç ù ü ú û")
         Dim b As String = Antiseche("b.txt", "Élève")
-        Choisir(a, b)
+        Dim ansi As String = Path.Combine(Dossier, "ansi.txt")
+        File.WriteAllBytes(ansi, {&HE9, &H20, &HE7}) ' "é ç" in ANSI (Windows-1252)
+        Choisir(a, b, ansi)
         Assert.Single(Modifier())
         Assert.Equal("e e e e a a a i i o o c u u u u", File.ReadAllText(a))
         Assert.Equal("Éleve", File.ReadAllText(b))
+        Assert.Equal("e c", File.ReadAllText(ansi))
     End Sub
 
     <Fact>
