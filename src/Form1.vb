@@ -30,6 +30,7 @@ Public Class Form1
 
     Private Sub Effect_Click(sender As System.Object, e As System.EventArgs) Handles Effect.Click
         Dim Fichier As String
+        Dim Echec As Boolean = False
         For Each Fichier In OpenFileDialog1.FileNames
             ' Each file is handled in its own Try, so one failing file is reported and the rest
             ' are still processed.
@@ -45,9 +46,10 @@ Public Class Form1
                 My.Computer.FileSystem.WriteAllText(Fichier, Texte, False)
             Catch ex As Exception
                 MsgBox(ex.ToString())
+                Echec = True
             End Try
         Next
-        MsgBox("Le fichier a correctement été modifié. Que la triche soit avec toi !")
+        If Not Echec Then MsgBox("Le fichier a correctement été modifié. Que la triche soit avec toi !")
 
     End Sub
 

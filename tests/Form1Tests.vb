@@ -112,14 +112,13 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Modifier_ReportsAFileThatFailsAndStillRewritesTheOthers()
+    Public Sub Modifier_ReportsAFileThatFailsInPlaceOfSuccessAndStillRewritesTheOthers()
         Dim perdu As String = Antiseche("perdu.txt", "é")
         Dim b As String = Antiseche("b.txt", "é")
         Choisir(perdu, b)
         File.Delete(perdu)
         Dim messages As List(Of String) = Modifier()
-        Assert.Equal(2, messages.Count)
-        Assert.Contains(perdu, messages(0))
+        Assert.Contains(perdu, Assert.Single(messages))
         Assert.Equal("e", File.ReadAllText(b))
     End Sub
 
